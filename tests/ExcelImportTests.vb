@@ -52,7 +52,7 @@ Public Class ExcelImportTests
     End Sub
 
     <Fact>
-    Public Sub ADroppedWorkbookIsShownAndAnyOtherFileGetsTheMessage()
+    Public Sub ADroppedWorkbookIsShownReadyToConvertAndAnyOtherFileGetsTheMessage()
         Dim path As String = Workbook(".xls", {"Amount"}, {"7"})
         OnImportTab(Sub(form)
                         Dim ui As New Ui
@@ -62,6 +62,8 @@ Public Class ExcelImportTests
                                   End Sub)
                         Assert.Equal({"MsgBoxTS: " & ResourceStrings.GetString(1142)}, ui.Messages)
                         Assert.Equal({"7"}, Column(form, 0))
+                        Assert.Equal(2, form.BsDataGridView1.ColumnCount)
+                        Assert.True(form.BsButton2.Enabled)
                     End Sub)
     End Sub
 

@@ -44,7 +44,7 @@ Class ExcelImportForm
                 Dim DT As New DataTable()
                 Dim sss = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(Paths(0), DT, msgs)
                 If sss Then
-                    BsDataGridView1.BSAddSetData(DT)
+                    ShowImported(DT)
                 End If
                 GC.Collect()
             End If
@@ -61,7 +61,6 @@ Class ExcelImportForm
         Dim OpenPath As String
         Dim DT As DataTable
         Dim xls As Boolean
-        Dim LastCol As Integer
         OpenF = New OpenFileDialog
         OpenF.Filter = "*.xls|*.xlsx"
         OpenF.FilterIndex = 2
@@ -72,23 +71,31 @@ Class ExcelImportForm
             DT = New DataTable
             xls = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(OpenF.FileName, DT, OpenPath)
             If xls Then
-                Me.BsDataGridView1.BSAddSetData(DT)
-                LastCol = Me.BsDataGridView1.ColumnCount - 1
-                For i As Integer = 0 To LastCol
-                    ' The first column whose header contains either string becomes the source
-                    ' column. If none matches, the text box keeps its previous value.
-                    Dim Found As Boolean = InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1252)) > 0 Or InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1260)) > 0
-                    If Found Then
-                        Me.BsTextBox1.BSText = (i + 1).ToString
-                        Exit For
-                    End If
-                Next
-                ' Every import appends a fresh result column at the end, named with its own index.
-                Me.BsDataGridView1.Columns.Add(CStr(LastCol + 1), ag.ResourceStrings.GetString(1268))
-                Me.BsButton2.Enabled = True
+                ShowImported(DT)
             End If
         End If
         GC.Collect()
+    End Sub
+
+    ''' <summary>
+    ''' Shows an imported table, whether opened or dropped, ready to convert.
+    ''' </summary>
+    Private Sub ShowImported(ByVal DT As DataTable)
+        Dim LastCol As Integer
+        Me.BsDataGridView1.BSAddSetData(DT)
+        LastCol = Me.BsDataGridView1.ColumnCount - 1
+        For i As Integer = 0 To LastCol
+            ' The first column whose header contains either string becomes the source
+            ' column. If none matches, the text box keeps its previous value.
+            Dim Found As Boolean = InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1252)) > 0 Or InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1260)) > 0
+            If Found Then
+                Me.BsTextBox1.BSText = (i + 1).ToString
+                Exit For
+            End If
+        Next
+        ' Every import appends a fresh result column at the end, named with its own index.
+        Me.BsDataGridView1.Columns.Add(CStr(LastCol + 1), ag.ResourceStrings.GetString(1268))
+        Me.BsButton2.Enabled = True
     End Sub
 
     Private Sub BsButton2_Click(sender As Object, e As EventArgs) Handles BsButton2.Click

@@ -12,7 +12,7 @@ Namespace BSlibv
             MaximizeBox = False
             MinimizeBox = False
             ShowInTaskbar = False
-            StartPosition = FormStartPosition.CenterParent
+            StartPosition = FormStartPosition.CenterScreen
             ClientSize = New Size(360, 150)
             Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
             Buttons.Controls.Add(ok)
