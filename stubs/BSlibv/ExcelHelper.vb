@@ -16,14 +16,9 @@ Namespace BSlibv.BSExcelHelper.BSExcelReadWrite
                 End Using
                 Dim sheet As ISheet = book.GetSheetAt(0)
                 Dim header As IRow = sheet.GetRow(sheet.FirstRowNum)
-                If header Is Nothing Then
-                    msg = "The sheet is empty."
-                    Return False
-                End If
                 Dim formatter As New DataFormatter()
                 For c As Integer = 0 To header.LastCellNum - 1
-                    Dim name As String = formatter.FormatCellValue(header.GetCell(c))
-                    table.Columns.Add(If(name = "" OrElse table.Columns.Contains(name), "Column" & (c + 1), name))
+                    table.Columns.Add(formatter.FormatCellValue(header.GetCell(c)))
                 Next
                 For r As Integer = sheet.FirstRowNum + 1 To sheet.LastRowNum
                     Dim row As IRow = sheet.GetRow(r)

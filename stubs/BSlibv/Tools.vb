@@ -13,12 +13,7 @@ Namespace BSlibv
                 table.Columns.Add(column.HeaderText)
             Next
             For Each row As DataGridViewRow In grid.Rows
-                If row.IsNewRow Then Continue For
-                Dim values(grid.Columns.Count - 1) As Object
-                For i As Integer = 0 To values.Length - 1
-                    values(i) = If(row.Cells(i).Value, DBNull.Value)
-                Next
-                table.Rows.Add(values)
+                table.Rows.Add(row.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value).ToArray())
             Next
             Return table
         End Function
