@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports App.Viewer
 Imports ChineseCapitalNumerals
 
@@ -30,9 +31,12 @@ Public Class MainFormTests
                            Dim page As TabPage = main.TabControl1.SelectedTab
                            Assert.Equal(opener.Key, page.Text)
                            Assert.Equal(3, main.TabControl1.TabCount)
-                           ' What the tab's close button does.
-                           page.Dispose()
+                           ' A click on the tab's close button (x).
+                           Dim tab = main.TabControl1.GetTabRect(main.TabControl1.SelectedIndex)
+                           Dim click As New MouseEventArgs(MouseButtons.Left, 1, tab.Right - 11, tab.Top + tab.Height \ 2, 0)
+                           GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.TabControl1, {click})
                            Assert.Equal(2, main.TabControl1.TabCount)
+                           Assert.True(main.TabControl1.SelectedTab.Visible, opener.Key)
                            opener.Value.Invoke()
                            Assert.Equal(3, main.TabControl1.TabCount)
                            Assert.Equal(opener.Key, main.TabControl1.SelectedTab.Text)

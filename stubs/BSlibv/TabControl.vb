@@ -112,13 +112,15 @@ Namespace BSlibv.BSTabPage
             e.Graphics.DrawLine(Pens.DimGray, box.Left, box.Bottom, box.Right, box.Top)
         End Sub
 
-        ' A click on a tab's close button disposes the page and the form it hosts.
+        ' A click on a tab's close button disposes the page and the form it hosts, then shows the
+        ' page that is selected, which Mono leaves hidden when it takes the closed page's index.
         Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
             MyBase.OnMouseUp(e)
             If Not closeVisible OrElse e.Button <> MouseButtons.Left Then Return
             For i As Integer = 0 To pages.Count - 1
                 If CloseBox(i).Contains(e.Location) Then
                     pages(i).Dispose()
+                    If SelectedTab IsNot Nothing Then SelectedTab.Show()
                     Return
                 End If
             Next
