@@ -58,6 +58,9 @@ Public Class MainFormTests
                        Assert.Equal(ResourceStrings.ckb(2326), document.TextBox2.Text)
                    End Using
                End Sub)
+        ' The lower section of an amount such as 10001 keeps its zero before the one.
+        Dim formatSection As MethodInfo = GetType(CapitalAmountConverter).GetMethod("FormatUnitGroups", BindingFlags.NonPublic Or BindingFlags.Static)
+        Assert.Equal(ResourceStrings.ckb(2224) & ResourceStrings.ckb(2272), formatSection.Invoke(Nothing, {"0001"}))
     End Sub
 
     <Fact>

@@ -43,7 +43,7 @@ Namespace ChineseCapitalNumerals
             ElseIf e >= 1000000000000D Then
                 o = ResourceStrings.ckb(2136)
             Else
-                Dim text As String = e.ToString(ResourceStrings.ckb(2184))
+                Dim text As String = e.ToString(ResourceStrings.ckb(2184), Globalization.CultureInfo.InvariantCulture)
                 Dim parts() As String = text.Split(New Char() {"."c})
                 Dim integerPart As String = parts(0)
                 Dim fractionPart As String
@@ -262,7 +262,8 @@ Namespace ChineseCapitalNumerals
             End If
 
             ' Padding to four makes each position's unit index fixed. For example, "305" becomes
-            ' "0305", which gives 3 with units(2), then one zero, then 5.
+            ' "0305", which gives one zero, 3 with units(2), one zero, then 5. The leading zero keeps
+            ' the place of a lower section's zeros; BuildDigits trims it from the highest section.
             Dim chars() As Char = text.PadLeft(4, "0"c).ToCharArray()
             Dim parts As New List(Of String)
             Dim digits() As String = {ResourceStrings.ckb(2224), ResourceStrings.ckb(2272), ResourceStrings.ckb(2278), ResourceStrings.ckb(2284), ResourceStrings.ckb(2290), ResourceStrings.ckb(2296), ResourceStrings.ckb(2302), ResourceStrings.ckb(2308), ResourceStrings.ckb(2314), ResourceStrings.ckb(2320)}
@@ -272,7 +273,7 @@ Namespace ChineseCapitalNumerals
                 Dim digit As Integer = Integer.Parse(chars(i).ToString())
                 If digit > 0 Then
                     parts.Add(digits(digit) & units(chars.Length - 1 - i))
-                ElseIf parts.Count > 0 AndAlso parts(parts.Count - 1) <> ResourceStrings.ckb(2224) Then
+                ElseIf parts.Count = 0 OrElse parts(parts.Count - 1) <> ResourceStrings.ckb(2224) Then
                     parts.Add(ResourceStrings.ckb(2224))
                 End If
             Next
