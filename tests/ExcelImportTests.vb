@@ -43,7 +43,14 @@ Public Class ExcelImportTests
     Public Sub ImportShowsTheSheetTakesTheSourceColumnFromItsHeaderAndAddsTheResultColumn()
         Dim path As String = Workbook(".xlsx", {"Name", "Sum " & ResourceStrings.GetString(1252)}, {"a", "12.5"}, {"b", "3"})
         OnImportTab(Sub(form)
-                        Import(form, path)
+                        ' The Open dialog offers both kinds of workbook.
+                        Dim types As Object() = Nothing
+                        Dim ui As New Ui With {.OnDialog = Sub(d)
+                                                               types = d.Controls.OfType(Of ComboBox)().First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDownList).Items.Cast(Of Object)().ToArray()
+                                                               Ui.ChooseFile(d, path)
+                                                           End Sub}
+                        ui.Answer(Sub() form.BsButton1.PerformClick())
+                        Assert.Equal({"*.xls", "*.xlsx"}, types)
                         Assert.Equal({"Name", "Sum " & ResourceStrings.GetString(1252), ResourceStrings.GetString(1268)}, form.BsDataGridView1.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText))
                         Assert.Equal({"12.5", "3"}, Column(form, 1))
                         Assert.Equal("2", form.BsTextBox1.Text)
@@ -82,7 +89,7 @@ Public Class ExcelImportTests
                         ui.Answer(Sub() form.BsButton2.PerformClick())
                         Dim amount As Func(Of Decimal, String) = AddressOf CapitalAmountConverter.FormatAmount
                         Assert.Equal({amount(1), Nothing, amount(3), amount(4), amount(5), Nothing}, Column(form, 1))
-                        Assert.Equal({"MsgBoxTS: " & ResourceStrings.GetString(1312), "MsgBoxOK: 成功"}, ui.Messages)
+                        Assert.Equal({"MsgBoxTS: " & ResourceStrings.GetString(1312)}, ui.Messages)
                         Assert.True(form.Enabled)
                         Assert.Empty(Application.OpenForms.OfType(Of Dialogs.ProgressDialog)())
                     End Sub)
@@ -111,7 +118,7 @@ Public Class ExcelImportTests
                         Dim ui As New Ui With {.GoAnswer = DialogResult.OK}
                         ui.Answer(Sub() form.BsButton2.PerformClick())
                         Assert.Equal({CapitalAmountConverter.FormatAmount(1), Nothing, Nothing}, Column(form, 1))
-                        Assert.Equal({"MsgBoxGO: " & ResourceStrings.GetString(1346), "MsgBoxOK: 成功"}, ui.Messages)
+                        Assert.Equal({"MsgBoxGO: " & ResourceStrings.GetString(1346)}, ui.Messages)
                     End Sub)
     End Sub
 

@@ -45,6 +45,9 @@ Class ExcelImportForm
                 Dim sss = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(Paths(0), DT, msgs)
                 If sss Then
                     ShowImported(DT)
+                Else
+                    Dim msgboxts2 As New MsgBoxTS("信息提示", msgs)
+                    msgboxts2.ShowDialog()
                 End If
                 GC.Collect()
             End If
@@ -62,7 +65,7 @@ Class ExcelImportForm
         Dim DT As DataTable
         Dim xls As Boolean
         OpenF = New OpenFileDialog
-        OpenF.Filter = "*.xls|*.xlsx"
+        OpenF.Filter = "*.xls|*.xls|*.xlsx|*.xlsx"
         OpenF.FilterIndex = 2
         OpenF.RestoreDirectory = True
         Opens = OpenF.ShowDialog() = Windows.Forms.DialogResult.OK
@@ -72,6 +75,9 @@ Class ExcelImportForm
             xls = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(OpenF.FileName, DT, OpenPath)
             If xls Then
                 ShowImported(DT)
+            Else
+                Dim MsgErr As New MsgBoxTS("信息提示", OpenPath)
+                MsgErr.ShowDialog()
             End If
         End If
         GC.Collect()
@@ -110,6 +116,7 @@ Class ExcelImportForm
             Progress.Show(Me)
             Progress.SetStatusText(ag.ResourceStrings.GetString(1280))
             Progress.SetProgressMaximum(Me.BsDataGridView1.RowCount)
+            Dim Stopped As Boolean = False
             For i As Long = 0 To RowMax
                 ' This lets the progress dialog repaint and register a close request. The form is
                 ' disabled above so clicks cannot re-enter this handler meanwhile.
@@ -147,6 +154,7 @@ Class ExcelImportForm
                     If NotRegistered Then
                         Dim MsgTs As New MsgBoxTS("信息提示", ag.ResourceStrings.GetString(1312))
                         MsgTs.ShowDialog()
+                        Stopped = True
                         Exit For
                     End If
                 End If
@@ -158,6 +166,7 @@ Class ExcelImportForm
                     Dim StopNow As Boolean = MsgGo.ShowDialog() = Windows.Forms.DialogResult.OK
                     If StopNow Then
                         Progress.RequestClose()
+                        Stopped = True
                         Exit For
                     Else
                         ' The flag is cleared so the prompt is not shown again on the next row
@@ -171,8 +180,11 @@ Class ExcelImportForm
             Next
             Progress.RequestClose()
             Me.Enabled = True
-            Dim MsgTiTl As New MsgBoxOK("信息提示", "成功")
-            MsgTiTl.ShowDialog()
+            ' Success is told only when every row was gone through.
+            If Not Stopped Then
+                Dim MsgTiTl As New MsgBoxOK("信息提示", "成功")
+                MsgTiTl.ShowDialog()
+            End If
         End If
     End Sub
 
@@ -198,9 +210,9 @@ Class ExcelImportForm
                 .RestoreDirectory = True
                 .AddExtension = True
                 .DefaultExt = ag.ResourceStrings.GetString(1520)
-                .Filter = "*.xlsx|*.xls"
+                .Filter = "*.xlsx|*.xlsx|*.xls|*.xls"
                 .Title = ag.ResourceStrings.GetString(1614)
-                .FileName = "数字中文大写" & Format(Now, "yyyyMMddhhmmss")
+                .FileName = "数字中文大写" & Format(Now, "yyyyMMddHHmmss")
                 OT = .ShowDialog() = Windows.Forms.DialogResult.OK
                 If OT Then
                     Dim msgs As Boolean = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.OutExcelToFile(BSTools.GetDgvToTable(Me.BsDataGridView1), DIOF.FileName, OTPath)
