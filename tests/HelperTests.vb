@@ -81,8 +81,8 @@ Public Class WebRequestTests
         ' The service's fixed address is reached through a proxy on this machine.
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & port & "/")
         Try
-            Assert.Equal("got key1=a&key2=b&key3=c&key4=d&key5=元", WebRequestUtil.PostFormData("a", "b", "c", "d", "元"))
-            Assert.Equal("POST http://service.example/post " & Encoding.UTF8.GetByteCount("key1=a&key2=b&key3=c&key4=d&key5=元"), seen)
+            Assert.Equal("got key1=a&key2=b&key3=c&key4=d&key5=%E5%85%83", WebRequestUtil.PostFormData("a", "b", "c", "d", "元"))
+            Assert.Equal("POST http://service.example/post " & "key1=a&key2=b&key3=c&key4=d&key5=%E5%85%83".Length, seen)
         Finally
             WebRequest.DefaultWebProxy = saved
             listener.Close()

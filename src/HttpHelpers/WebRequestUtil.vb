@@ -20,9 +20,8 @@ Friend Class WebRequestUtil
     ''' <remarks></remarks>
     Shared Function PostFormData(ByVal Value1 As Object, ByVal Value2 As Object, ByVal Value3 As Object, ByVal Value4 As Object, ByVal Value5 As Object) As String
         Dim sb As New StringBuilder
-        ' Values are inserted as they stand, so a value containing & or = would split into extra
-        ' fields.
-        sb.Append("key1=" & CStr(Value1) & "&key2=" & CStr(Value2) & "&key3=" & CStr(Value3) & "&key4=" & CStr(Value4) & "&key5=" & CStr(Value5))
+        ' Values are URL-encoded, so a value containing &, =, + or a space stays one field as it is.
+        sb.Append("key1=" & WebUtility.UrlEncode(CStr(Value1)) & "&key2=" & WebUtility.UrlEncode(CStr(Value2)) & "&key3=" & WebUtility.UrlEncode(CStr(Value3)) & "&key4=" & WebUtility.UrlEncode(CStr(Value4)) & "&key5=" & WebUtility.UrlEncode(CStr(Value5)))
         ' UTF-8 bytes are counted here. Chinese characters take several bytes each, so
         ' ContentLength must come from this array, not the string length.
         Dim PostByte = Encoding.UTF8.GetBytes(sb.ToString())
@@ -52,9 +51,10 @@ Friend Class WebRequestUtil
             HR = IRH.GetResponse()
             SR = New StreamReader(HR.GetResponseStream(), System.Text.Encoding.UTF8)
             Result = SR.ReadToEnd
-            SR.Close()
-            HR.Close()
         Catch
+        Finally
+            If SR IsNot Nothing Then SR.Close()
+            If HR IsNot Nothing Then HR.Close()
         End Try
         ' Stays empty when any step fails, so callers cannot tell failure from an empty reply.
         Return Result
@@ -78,16 +78,17 @@ Friend Class WebRequestUtil
             IRH.Method = "POST"
             IRH.ContentType = "application/x-www-form-urlencoded"
             IRH.ContentLength = PostByte.Length
-            Dim reqStream As Stream = IRH.GetRequestStream()
-            reqStream.Write(PostByte, 0, PostByte.Length)
             ' The body must be fully written and the stream closed before GetResponse.
-            reqStream.Close()
+            Using reqStream As Stream = IRH.GetRequestStream()
+                reqStream.Write(PostByte, 0, PostByte.Length)
+            End Using
             HR = IRH.GetResponse
             SR = New StreamReader(HR.GetResponseStream, System.Text.Encoding.UTF8)
             Result = SR.ReadToEnd
-            SR.Close()
-            HR.Close()
         Catch ex As Exception
+        Finally
+            If SR IsNot Nothing Then SR.Close()
+            If HR IsNot Nothing Then HR.Close()
         End Try
         Return Result
     End Function
