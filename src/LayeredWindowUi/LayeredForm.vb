@@ -54,10 +54,10 @@ Namespace LayeredWindowUi
                 e.Result = New IntPtr(3)
                 Return
             End If
-            ' WM_NCACTIVATE. When the low word of wParam is nonzero, this window is being shown as
-            ' active, so activation is handed off through SetActiveWindow before the default
-            ' handling runs.
-            If e.Msg = &H86 Then
+            ' WM_ACTIVATE. When the low word of wParam is nonzero, this window is being activated,
+            ' so activation is handed back to the window in lParam, the one being deactivated,
+            ' through SetActiveWindow before the default handling runs.
+            If e.Msg = &H6 Then
                 If (e.WParam.ToInt32() And &HFFFF) <> 0 Then
                     If e.LParam <> IntPtr.Zero Then
                         SetActiveWindow(e.LParam)
@@ -129,10 +129,9 @@ Namespace LayeredWindowUi
         ''' </summary>
         Private Sub ApplyLayeredExStyle()
             Dim exStyle As Integer = Win32.GetWindowLong(Me.Handle, -20)
-            ' Index -20 is GWL_EXSTYLE. &H80020 is WS_EX_LAYERED plus WS_EX_TRANSPARENT, written
-            ' as the whole value rather than OR-ed in, so mouse input passes through to the
-            ' windows below.
-            Dim result As Integer = Win32.SetWindowLong(Me.Handle, -20, &H80020)
+            ' Index -20 is GWL_EXSTYLE. &H80020 is WS_EX_LAYERED plus WS_EX_TRANSPARENT, OR-ed into
+            ' the existing bits, so mouse input passes through to the windows below.
+            Dim result As Integer = Win32.SetWindowLong(Me.Handle, -20, exStyle Or &H80020)
         End Sub
 
         ''' <summary>
@@ -148,6 +147,7 @@ Namespace LayeredWindowUi
             g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             g.PixelOffsetMode = Drawing2D.PixelOffsetMode.HighQuality
             ImageDrawRect.DrawRect(g, CType(ResourceAccess.ResourceStrings.GetBitmap01(), Bitmap), Me.ClientRectangle, Rectangle.FromLTRB(margins.X, margins.Y, margins.Width, margins.Height), 1, 1)
+            g.Dispose()
 
             ' Per-pixel alpha in UpdateLayeredWindow needs a 32-bit ARGB bitmap; any other pixel
             ' format is rejected here.
@@ -195,6 +195,7 @@ Namespace LayeredWindowUi
                 '釋放Dc資源
                 Win32.ReleaseDC(IntPtr.Zero, screenDC)
                 Win32.DeleteDC(CompatibleHdc)
+                screenBitmap.Dispose()
             End Try
         End Sub
 

@@ -34,10 +34,10 @@ Partial Friend Class LoadingForm
             m.Result = New IntPtr(3)
             Exit Sub
         End If
-        ' On WM_NCACTIVATE, if this form is becoming active, activation goes to the window in
-        ' LParam, or is cleared when none is given.
-        Dim isNcActivate As Boolean = m.Msg = &H86
-        If isNcActivate Then
+        ' On WM_ACTIVATE, if this form is becoming active, activation goes back to the window in
+        ' LParam, the one being deactivated, or is cleared when none is given.
+        Dim isActivate As Boolean = m.Msg = &H6
+        If isActivate Then
             Dim isActive As Boolean = (m.WParam.ToInt32() And &HFFFF) <> 0
             If isActive Then
                 Dim hasOtherWindow As Boolean = m.LParam <> IntPtr.Zero

@@ -122,6 +122,7 @@ Partial Class MainForm
     Private Sub 关于AToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 关于AToolStripMenuItem.Click
         Dim Version As t.AboutForm = New t.AboutForm
         Version.ShowDialog()
+        Version.Dispose()
     End Sub
 
     ''' <summary>
