@@ -51,7 +51,7 @@ Public Class MainFormTests
         Ui.Run(Sub()
                    Using main As New MainForm
                        main.Show()
-                       Dim document As g.DocumentForm = CType(main._documentInstance, g.DocumentForm)
+                       Dim document As DocumentUi.DocumentForm = CType(main._documentInstance, DocumentUi.DocumentForm)
                        document.TextBox1.Text = "1234.5"
                        Assert.Equal(CapitalAmountConverter.FormatAmount(1234.5D), document.TextBox2.Text)
                        document.TextBox1.Text = "12a"
@@ -69,9 +69,9 @@ Public Class MainFormTests
                    Using main As New MainForm
                        main.Show()
                        Dim shown As String = Nothing
-                       Dim about As t.AboutForm = Nothing
+                       Dim about As AboutUi.AboutForm = Nothing
                        Dim ui As New Ui With {.OnDialog = Sub(d)
-                                                              about = CType(d, t.AboutForm)
+                                                              about = CType(d, AboutUi.AboutForm)
                                                               shown = about.Label1.Text
                                                               about.Button1.PerformClick()
                                                           End Sub}

@@ -8,7 +8,7 @@ Partial Class MainForm
     Public _reportTab As Object
     Public _reportCreated As Boolean
 
-    Private countX As Integer = 0
+    Private blinkTicks As Integer = 0
 
     Public _secondaryInstance As Object
     Public _secondaryTab As Object
@@ -26,12 +26,12 @@ Partial Class MainForm
         ' The created flag stays True after the user closes the tab, so the IsDisposed check below
         ' rebuilds the page. That keeps one document tab at most.
         If _documentCreated <> True Then
-            _documentInstance = New g.DocumentForm
+            _documentInstance = New DocumentUi.DocumentForm
             _documentTab = TabControl1.TabPages.Add(_documentInstance)
             _documentCreated = True
         Else
             If CType(_documentTab, Control).IsDisposed = True Then
-                _documentInstance = New g.DocumentForm
+                _documentInstance = New DocumentUi.DocumentForm
                 _documentTab = TabControl1.TabPages.Add(_documentInstance)
             End If
             TabControl1.TabPages.SetToTabPackShow(_documentTab)
@@ -41,12 +41,12 @@ Partial Class MainForm
     Public Sub OpenReportTab()
         ' Same single-tab rule as OpenDocumentTab.
         If _reportCreated <> True Then
-            _reportInstance = New p.ReportForm
+            _reportInstance = New ReportUi.ReportForm
             _reportTab = TabControl1.TabPages.Add(_reportInstance)
             _reportCreated = True
         Else
             If CType(_reportTab, BSlibv.BSTabPage.TabPage).IsDisposed = True Then
-                _reportInstance = New p.ReportForm
+                _reportInstance = New ReportUi.ReportForm
                 _reportTab = TabControl1.TabPages.Add(_reportInstance)
             End If
             TabControl1.TabPages.SetToTabPackShow(CType(_reportTab, BSlibv.BSTabPage.TabPage))
@@ -76,7 +76,7 @@ Partial Class MainForm
             ' different text stops any blink and clears the link style first.
             If ToolStripStatusLabel5.Text = statusText Then
                 Timer1.Start()
-                countX = 0
+                blinkTicks = 0
             Else
                 Timer1.Stop()
                 ToolStripStatusLabel5.IsLink = False
@@ -120,9 +120,9 @@ Partial Class MainForm
     End Sub
 
     Private Sub 关于AToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 关于AToolStripMenuItem.Click
-        Dim Version As t.AboutForm = New t.AboutForm
-        Version.ShowDialog()
-        Version.Dispose()
+        Dim About As New AboutUi.AboutForm
+        About.ShowDialog()
+        About.Dispose()
     End Sub
 
     ''' <summary>
@@ -130,13 +130,13 @@ Partial Class MainForm
     ''' and on a tick that leaves IsLink False, so it never stays underlined. At the 150 ms interval
     ''' that is about 1.2 seconds.
     ''' </summary>
-    Private Sub Main_Status(sender As Object, e As EventArgs) Handles Timer1.Tick
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
         ToolStripStatusLabel5.IsLink = Not ToolStripStatusLabel5.IsLink
 
-        countX += 1
+        blinkTicks += 1
 
-        If countX >= 8 And ToolStripStatusLabel5.IsLink = False Then
+        If blinkTicks >= 8 And ToolStripStatusLabel5.IsLink = False Then
             Timer1.Stop()
         End If
 

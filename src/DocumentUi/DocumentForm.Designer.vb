@@ -1,4 +1,4 @@
-Namespace g
+Namespace DocumentUi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class DocumentForm
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace g
+Namespace DocumentUi
 Class DocumentForm
 
     ' The result follows the input as it is typed.

@@ -1,4 +1,4 @@
-Namespace t
+Namespace AboutUi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class AboutForm
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace p
+Namespace ReportUi
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ReportForm
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-Namespace t
+Namespace AboutUi
 Class AboutForm
 
     Private Sub AboutForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
