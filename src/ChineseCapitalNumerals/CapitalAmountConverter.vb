@@ -34,16 +34,16 @@ Namespace ChineseCapitalNumerals
             aat(Me)
         End Sub
 
-        Public Shared Function FormatAmount(ByVal e As Decimal) As String
-            Dim o As String
-            If e = Decimal.Zero Then
-                o = ResourceStrings.ckb(2120)
-            ElseIf e < Decimal.Zero Then
-                o = ResourceStrings.ckb(2130) & FormatAmount(Math.Abs(e))
-            ElseIf e >= 1000000000000D Then
-                o = ResourceStrings.ckb(2136)
+        Public Shared Function FormatAmount(ByVal amount As Decimal) As String
+            Dim result As String
+            If amount = Decimal.Zero Then
+                result = ResourceStrings.ckb(2120)
+            ElseIf amount < Decimal.Zero Then
+                result = ResourceStrings.ckb(2130) & FormatAmount(Math.Abs(amount))
+            ElseIf amount >= 1000000000000D Then
+                result = ResourceStrings.ckb(2136)
             Else
-                Dim text As String = e.ToString(ResourceStrings.ckb(2184), Globalization.CultureInfo.InvariantCulture)
+                Dim text As String = amount.ToString(ResourceStrings.ckb(2184), Globalization.CultureInfo.InvariantCulture)
                 Dim parts() As String = text.Split(New Char() {"."c})
                 Dim integerPart As String = parts(0)
                 Dim fractionPart As String
@@ -57,24 +57,24 @@ Namespace ChineseCapitalNumerals
                 ' An empty integer text means the amount is below one, so only the fraction is
                 ' shown.
                 If String.IsNullOrEmpty(integerText) Then
-                    o = fractionText
+                    result = fractionText
                 ElseIf String.IsNullOrEmpty(fractionText) Then
-                    o = integerText & ResourceStrings.ckb(2200)
+                    result = integerText & ResourceStrings.ckb(2200)
                 Else
-                    o = integerText & fractionText
+                    result = integerText & fractionText
                 End If
             End If
-            Return o
+            Return result
         End Function
 
-        Public Shared Function ParseAmount(ByVal e As Object) As Decimal
+        Public Shared Function ParseAmount(ByVal value As Object) As Decimal
             ' A null string reads as zero; DirectCast throws for any argument that is not a
             ' String.
-            If String.IsNullOrWhiteSpace(DirectCast(e, String)) Then
+            If String.IsNullOrWhiteSpace(DirectCast(value, String)) Then
                 Return Decimal.Zero
             End If
 
-            Dim text As String = NormalizeText(e)
+            Dim text As String = NormalizeText(value)
             Dim negative As Boolean = False
             If text.StartsWith(ResourceStrings.ckb(2130)) Then
                 negative = True
@@ -100,7 +100,7 @@ Namespace ChineseCapitalNumerals
             End If
 
             Dim wholeValue As Long = ParseWholeNumber(integerText)
-            Dim cents As Integer = GetScale(fractionText)
+            Dim cents As Integer = ParseCents(fractionText)
             ' Cents are scaled by 100, so whole 12 and cents 35 give 12.35.
             Dim result As Decimal = New Decimal(wholeValue) + New Decimal(cents) / 100D
             If negative Then
@@ -109,15 +109,14 @@ Namespace ChineseCapitalNumerals
             Return result
         End Function
 
-        Private Shared Function NormalizeText(ByVal e As Object) As String
-            Dim text As String = DirectCast(e, String).Replace(ResourceStrings.ckb(2206), "").Replace(ResourceStrings.ckb(2212), "")
+        Private Shared Function NormalizeText(ByVal text As String) As String
+            text = text.Replace(ResourceStrings.ckb(2206), "").Replace(ResourceStrings.ckb(2212), "")
             text = text.Replace(ResourceStrings.ckb(2218), ResourceStrings.ckb(2084))
             text = text.Replace(ResourceStrings.ckb(2218), ResourceStrings.ckb(2084))
             Return text
         End Function
 
-        Private Shared Function ParseWholeNumber(ByVal e As Object) As Long
-            Dim text As String = DirectCast(e, String)
+        Private Shared Function ParseWholeNumber(ByVal text As String) As Long
             If String.IsNullOrEmpty(text) Then
                 Return 0L
             End If
@@ -170,8 +169,7 @@ Namespace ChineseCapitalNumerals
             Return total
         End Function
 
-        Private Shared Function GetScale(ByVal e As Object) As Integer
-            Dim text As String = DirectCast(e, String)
+        Private Shared Function ParseCents(ByVal text As String) As Integer
             If String.IsNullOrEmpty(text) Then
                 Return 0
             End If
@@ -205,8 +203,7 @@ Namespace ChineseCapitalNumerals
             Return cents
         End Function
 
-        Private Shared Function BuildDigits(ByVal e As Object) As String
-            Dim text As String = DirectCast(e, String)
+        Private Shared Function BuildDigits(ByVal text As String) As String
             If text = ResourceStrings.ckb(2230) Then
                 Return ""
             End If
@@ -255,8 +252,7 @@ Namespace ChineseCapitalNumerals
             Return result
         End Function
 
-        Private Shared Function FormatUnitGroups(ByVal e As Object) As String
-            Dim text As String = DirectCast(e, String)
+        Private Shared Function FormatUnitGroups(ByVal text As String) As String
             If text = ResourceStrings.ckb(2260) Then
                 Return ResourceStrings.ckb(2224)
             End If
@@ -285,8 +281,7 @@ Namespace ChineseCapitalNumerals
             Return String.Join("", parts)
         End Function
 
-        Private Shared Function FormatFraction(ByVal e As Object) As String
-            Dim text As String = DirectCast(e, String)
+        Private Shared Function FormatFraction(ByVal text As String) As String
             If String.IsNullOrEmpty(text) OrElse text = ResourceStrings.ckb(2192) Then
                 Return ""
             End If
@@ -308,11 +303,11 @@ Namespace ChineseCapitalNumerals
             Return String.Join("", parts)
         End Function
 
-        Public Shared Function FormatNumericText(ByVal e As Object) As String
-            Dim value As Decimal = Decimal.Zero
+        Public Shared Function FormatNumericText(ByVal value As Object) As String
+            Dim amount As Decimal = Decimal.Zero
             ' Non-numeric text returns a fixed message instead of throwing.
-            If Decimal.TryParse(DirectCast(e, String), value) Then
-                Return FormatAmount(Decimal.Parse(DirectCast(e, String)))
+            If Decimal.TryParse(DirectCast(value, String), amount) Then
+                Return FormatAmount(Decimal.Parse(DirectCast(value, String)))
             Else
                 Return ResourceStrings.ckb(2326)
             End If
