@@ -20,8 +20,7 @@ Class ExcelImportForm
 #Region "托放"
 
     Private Sub BsDataGridView1_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles BsDataGridView1.DragEnter
-        Dim filekzm As Boolean = e.Data.GetDataPresent(DataFormats.FileDrop)
-        If filekzm Then
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Possible target flags: Move, Copy, Scroll, Link
             e.Effect = DragDropEffects.Copy
         Else
@@ -35,18 +34,16 @@ Class ExcelImportForm
             Dim Paths() As String = e.Data.GetData(DataFormats.FileDrop)
             ' Only the first dropped file is checked and loaded. The extension must match ".xls"
             ' or ".xlsx" exactly.
-            Dim filekzm As Boolean = Path.GetExtension(Paths(0)) <> ".xls" And Path.GetExtension(Paths(0)) <> ".xlsx"
-            If filekzm Then
+            If Path.GetExtension(Paths(0)) <> ".xls" And Path.GetExtension(Paths(0)) <> ".xlsx" Then
                 Dim msgboxts1 As New MsgBoxTS("信息提示", ag.ResourceStrings.GetString(1142))
                 msgboxts1.ShowDialog()
             Else
-                Dim msgs As String = ""
+                Dim ErrorMessage As String = ""
                 Dim DT As New DataTable()
-                Dim sss = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(Paths(0), DT, msgs)
-                If sss Then
+                If BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(Paths(0), DT, ErrorMessage) Then
                     ShowImported(DT)
                 Else
-                    Dim msgboxts2 As New MsgBoxTS("信息提示", msgs)
+                    Dim msgboxts2 As New MsgBoxTS("信息提示", ErrorMessage)
                     msgboxts2.ShowDialog()
                 End If
                 GC.Collect()
@@ -60,23 +57,19 @@ Class ExcelImportForm
 
     Private Sub BsButton1_Click(sender As Object, e As EventArgs) Handles BsButton1.Click
         Dim OpenF As OpenFileDialog
-        Dim Opens As Boolean
-        Dim OpenPath As String
+        Dim ErrorMessage As String
         Dim DT As DataTable
-        Dim xls As Boolean
         OpenF = New OpenFileDialog
         OpenF.Filter = "*.xls|*.xls|*.xlsx|*.xlsx"
         OpenF.FilterIndex = 2
         OpenF.RestoreDirectory = True
-        Opens = OpenF.ShowDialog() = Windows.Forms.DialogResult.OK
-        If Opens Then
-            OpenPath = ""
+        If OpenF.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ErrorMessage = ""
             DT = New DataTable
-            xls = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(OpenF.FileName, DT, OpenPath)
-            If xls Then
+            If BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.LoadingExcelFielToDataTable(OpenF.FileName, DT, ErrorMessage) Then
                 ShowImported(DT)
             Else
-                Dim MsgErr As New MsgBoxTS("信息提示", OpenPath)
+                Dim MsgErr As New MsgBoxTS("信息提示", ErrorMessage)
                 MsgErr.ShowDialog()
             End If
         End If
@@ -93,8 +86,7 @@ Class ExcelImportForm
         For i As Integer = 0 To LastCol
             ' The first column whose header contains either string becomes the source
             ' column. If none matches, the text box keeps its previous value.
-            Dim Found As Boolean = InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1252)) > 0 Or InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1260)) > 0
-            If Found Then
+            If InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1252)) > 0 Or InStr(Me.BsDataGridView1.Columns(i).HeaderText, ag.ResourceStrings.GetString(1260)) > 0 Then
                 Me.BsTextBox1.BSText = (i + 1).ToString
                 Exit For
             End If
@@ -105,11 +97,9 @@ Class ExcelImportForm
     End Sub
 
     Private Sub BsButton2_Click(sender As Object, e As EventArgs) Handles BsButton2.Click
-        Dim ColName As String
         Dim ColTxt As String
         Dim RowMax As Long = Me.BsDataGridView1.RowCount - 1
-        Dim HasRows As Boolean = RowMax >= 0
-        If HasRows Then
+        If RowMax >= 0 Then
             Me.Enabled = False
             Dim Store As New Hosting.KeyValueStore
             Dim Progress As New Dialogs.ProgressDialog(Store)
@@ -141,8 +131,8 @@ Class ExcelImportForm
                         ' adding the result column at the end.
                         Me.BsDataGridView1.Rows(CInt(i)).Cells(Me.BsDataGridView1.ColumnCount - 1).Value = ColTxt
                     Else
-                        ColName = CStr(ChineseCapitalNumerals.CapitalAmountConverter.ParseAmount(CellText))
-                        Me.BsDataGridView1.Rows(CInt(i)).Cells(Me.BsDataGridView1.ColumnCount - 1).Value = ColName
+                        ColTxt = CStr(ChineseCapitalNumerals.CapitalAmountConverter.ParseAmount(CellText))
+                        Me.BsDataGridView1.Rows(CInt(i)).Cells(Me.BsDataGridView1.ColumnCount - 1).Value = ColTxt
                     End If
                 Catch ex As Exception
                 End Try
@@ -159,12 +149,10 @@ Class ExcelImportForm
                     End If
                 End If
                 ' The close request comes through the store shared with the progress dialog.
-                Dim CloseRequested As Boolean = Store.IsClose
-                If CloseRequested Then
+                If Store.IsClose Then
                     Me.Focus()
                     Dim MsgGo As New MsgBoxGO(ag.ResourceStrings.GetString(1332), ag.ResourceStrings.GetString(1346))
-                    Dim StopNow As Boolean = MsgGo.ShowDialog() = Windows.Forms.DialogResult.OK
-                    If StopNow Then
+                    If MsgGo.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         Progress.RequestClose()
                         Stopped = True
                         Exit For
@@ -197,26 +185,22 @@ Class ExcelImportForm
 #End Region
 
     Private Sub BsButton3_Click(sender As Object, e As EventArgs) Handles BsButton3.Click
-        Dim DIOF As SaveFileDialog
-        Dim OT As Boolean
+        Dim SaveF As SaveFileDialog
         Dim OTPath As String
         Dim MsgTiTl As MsgBoxOK
         Dim MsgErr As MsgBoxOK
-        Dim rc As Boolean = Me.BsDataGridView1.Rows.Count > 0
-        If rc Then
-            DIOF = New SaveFileDialog
+        If Me.BsDataGridView1.Rows.Count > 0 Then
+            SaveF = New SaveFileDialog
             OTPath = ""
-            With DIOF
+            With SaveF
                 .RestoreDirectory = True
                 .AddExtension = True
                 .DefaultExt = ag.ResourceStrings.GetString(1520)
                 .Filter = "*.xlsx|*.xlsx|*.xls|*.xls"
                 .Title = ag.ResourceStrings.GetString(1614)
                 .FileName = "数字中文大写" & Format(Now, "yyyyMMddHHmmss")
-                OT = .ShowDialog() = Windows.Forms.DialogResult.OK
-                If OT Then
-                    Dim msgs As Boolean = BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.OutExcelToFile(BSTools.GetDgvToTable(Me.BsDataGridView1), DIOF.FileName, OTPath)
-                    If msgs Then
+                If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    If BSExcelHelper.BSExcelReadWrite.NPOIExcelHelper.OutExcelToFile(BSTools.GetDgvToTable(Me.BsDataGridView1), SaveF.FileName, OTPath) Then
                         MsgTiTl = New MsgBoxOK("信息提示", ag.ResourceStrings.GetString(1666))
                         MsgTiTl.ShowDialog()
                     Else
