@@ -7,14 +7,14 @@ Imports BSlibv.BSGDI
 Namespace Dialogs
 Partial Friend Class ProgressDialog
 
-  Dim loginform
+  Dim store As Hosting.KeyValueStore
 
   <DllImport("user32.dll")>
-  Private Shared Function SetActiveWindow(p0 As IntPtr) As IntPtr
+  Private Shared Function SetActiveWindow(hWnd As IntPtr) As IntPtr
   End Function
 
   Private loadsize As Size
-  Dim isclosexu As Boolean = False
+  Dim closeAllowed As Boolean = False
 
   ''' <summary>
   ''' Unless RequestClose ran first, closing is cancelled and only the host's IsClose flag is set,
@@ -22,9 +22,9 @@ Partial Friend Class ProgressDialog
   ''' </summary>
   Private Sub ProgressDialog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-    If Not isclosexu Then
+    If Not closeAllowed Then
       e.Cancel = True
-      CType(loginform, Hosting.KeyValueStore).IsClose = True
+      store.IsClose = True
       Return
     End If
     BSlibv.BSCGWin.Win32.AnimateWindow(Me.Handle, 150, &H90000)    '淡出--隐藏
@@ -57,8 +57,7 @@ Partial Friend Class ProgressDialog
 
   Protected Overrides Sub OnVisibleChanged(e As EventArgs)
 
-    Dim iswin As Boolean = Me.Visible
-    If iswin Then
+    If Me.Visible Then
       If Not Me.DesignMode Then
         BSlibv.BSCGWin.Win32.AnimateWindow(Me.Handle, 150, &HA0000)    '淡入--显示
       End If
@@ -71,7 +70,7 @@ Partial Friend Class ProgressDialog
   End Sub
 
   Public Sub RequestClose()
-    isclosexu = True
+    closeAllowed = True
     Me.Close()
   End Sub
 
@@ -121,7 +120,7 @@ Partial Friend Class ProgressDialog
   ''' This only signals the host; the dialog stays open until RequestClose.
   ''' </summary>
   Private Sub BsButton1_Click(sender As Object, e As EventArgs) Handles BsButton1.Click
-    CType(loginform, Hosting.KeyValueStore).IsClose = True
+    store.IsClose = True
   End Sub
 
 
@@ -154,7 +153,7 @@ Partial Friend Class ProgressDialog
     ' This call is required by the Designer.
     InitializeComponent()
 
-    loginform = host
+    store = host
 
     ' Add any initialization after the InitializeComponent() call.
 

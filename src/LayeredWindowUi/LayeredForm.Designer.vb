@@ -4,13 +4,13 @@ Namespace LayeredWindowUi
         Inherits System.Windows.Forms.Form
 
         <System.Diagnostics.DebuggerNonUserCode()>
-        Protected Overrides Sub Dispose(e As Boolean)
+        Protected Overrides Sub Dispose(disposing As Boolean)
             Try
-                If e Then
+                If disposing Then
                     If Not components Is Nothing Then components.Dispose()
                 End If
             Finally
-                MyBase.Dispose(e)
+                MyBase.Dispose(disposing)
             End Try
         End Sub
 

@@ -7,7 +7,7 @@ Namespace LayeredWindowUi
 #Region "API"
 
         <DllImport("user32.dll", EntryPoint:="SetActiveWindow")>
-        Private Shared Function SetActiveWindow(p0 As IntPtr) As IntPtr
+        Private Shared Function SetActiveWindow(hWnd As IntPtr) As IntPtr
 
         End Function
 
@@ -21,52 +21,52 @@ Namespace LayeredWindowUi
         ''' <summary>
         ''' 建立陰影視窗
         ''' </summary>
-        ''' <param name="e">被包圍的視窗</param>
+        ''' <param name="form">被包圍的視窗</param>
         ''' <remarks></remarks>
-        Public Sub New(ByVal e As Form)
+        Public Sub New(ByVal form As Form)
             Me.InitializeComponent()
-            forms = e
+            forms = form
             Me.InitializeComponent()
-            Me.TopMost = e.TopMost
+            Me.TopMost = form.TopMost
             forms.BringToFront()
             Me.ShowInTaskbar = False
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
             '調整窗體位置
-            Me.Location = New Point(e.Location.X - 5, e.Location.Y - 5)
-            Me.Icon = e.Icon
+            Me.Location = New Point(form.Location.X - 5, form.Location.Y - 5)
+            Me.Icon = form.Icon
             '設置是否顯示程式圖標
-            Me.ShowIcon = e.ShowIcon
+            Me.ShowIcon = form.ShowIcon
             '調整窗體大小
-            Me.Width = e.Width + 10
-            Me.Height = e.Height + 10
-            Me.Text = e.Text
-            AddHandler e.LocationChanged, AddressOf Forms_LocationChanged
-            AddHandler e.SizeChanged, AddressOf Forms_SizeChanged
-            AddHandler e.VisibleChanged, AddressOf Forms_VisibleChanged
+            Me.Width = form.Width + 10
+            Me.Height = form.Height + 10
+            Me.Text = form.Text
+            AddHandler form.LocationChanged, AddressOf Forms_LocationChanged
+            AddHandler form.SizeChanged, AddressOf Forms_SizeChanged
+            AddHandler form.VisibleChanged, AddressOf Forms_VisibleChanged
             Me.UpdateLayeredBitmap()
             Me.ApplyLayeredExStyle()
         End Sub
 
-        Protected Overrides Sub WndProc(ByRef e As Message)
+        Protected Overrides Sub WndProc(ByRef m As Message)
             ' WM_MOUSEACTIVATE is answered with 3 (MA_NOACTIVATE), so clicking the shadow never
             ' activates it and focus stays with the surrounded window.
-            If e.Msg = &H21 Then
-                e.Result = New IntPtr(3)
+            If m.Msg = &H21 Then
+                m.Result = New IntPtr(3)
                 Return
             End If
             ' WM_ACTIVATE. When the low word of wParam is nonzero, this window is being activated,
             ' so activation is handed back to the window in lParam, the one being deactivated,
             ' through SetActiveWindow before the default handling runs.
-            If e.Msg = &H6 Then
-                If (e.WParam.ToInt32() And &HFFFF) <> 0 Then
-                    If e.LParam <> IntPtr.Zero Then
-                        SetActiveWindow(e.LParam)
+            If m.Msg = &H6 Then
+                If (m.WParam.ToInt32() And &HFFFF) <> 0 Then
+                    If m.LParam <> IntPtr.Zero Then
+                        SetActiveWindow(m.LParam)
                     Else
                         SetActiveWindow(IntPtr.Zero)
                     End If
                 End If
             End If
-            MyBase.WndProc(e)
+            MyBase.WndProc(m)
         End Sub
 
         ''' <summary>
@@ -108,19 +108,19 @@ Namespace LayeredWindowUi
         End Sub
 
         '動態設置窗體位置
-        Private Sub Forms_LocationChanged(es As Object, e As System.EventArgs)
+        Private Sub Forms_LocationChanged(sender As Object, e As System.EventArgs)
             Me.Location = New Point(forms.Left - 5, forms.Top - 5)
         End Sub
 
         '跟隨調整窗體大小並重繪
-        Private Sub Forms_SizeChanged(es As Object, e As System.EventArgs)
+        Private Sub Forms_SizeChanged(sender As Object, e As System.EventArgs)
             Me.Width = forms.Width + 10
             Me.Height = forms.Height + 10
             Me.UpdateLayeredBitmap()
         End Sub
 
         '歸攏顯示/隱藏狀態
-        Private Sub Forms_VisibleChanged(es As Object, e As System.EventArgs)
+        Private Sub Forms_VisibleChanged(sender As Object, e As System.EventArgs)
             Me.Visible = forms.Visible
         End Sub
 
@@ -131,7 +131,7 @@ Namespace LayeredWindowUi
             Dim exStyle As Integer = Win32.GetWindowLong(Me.Handle, -20)
             ' Index -20 is GWL_EXSTYLE. &H80020 is WS_EX_LAYERED plus WS_EX_TRANSPARENT, OR-ed into
             ' the existing bits, so mouse input passes through to the windows below.
-            Dim result As Integer = Win32.SetWindowLong(Me.Handle, -20, exStyle Or &H80020)
+            Win32.SetWindowLong(Me.Handle, -20, exStyle Or &H80020)
         End Sub
 
         ''' <summary>

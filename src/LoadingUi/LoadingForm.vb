@@ -29,19 +29,15 @@ Partial Friend Class LoadingForm
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' Replying 3 (MA_NOACTIVATE) to WM_MOUSEACTIVATE lets a click reach this form without
         ' activating it.
-        Dim isMouseActivate As Boolean = m.Msg = &H21
-        If isMouseActivate Then
+        If m.Msg = &H21 Then
             m.Result = New IntPtr(3)
             Exit Sub
         End If
         ' On WM_ACTIVATE, if this form is becoming active, activation goes back to the window in
         ' LParam, the one being deactivated, or is cleared when none is given.
-        Dim isActivate As Boolean = m.Msg = &H6
-        If isActivate Then
-            Dim isActive As Boolean = (m.WParam.ToInt32() And &HFFFF) <> 0
-            If isActive Then
-                Dim hasOtherWindow As Boolean = m.LParam <> IntPtr.Zero
-                If hasOtherWindow Then
+        If m.Msg = &H6 Then
+            If (m.WParam.ToInt32() And &HFFFF) <> 0 Then
+                If m.LParam <> IntPtr.Zero Then
                     Call SetActiveWindow(m.LParam)
                 Else
                     Call SetActiveWindow(IntPtr.Zero)
@@ -66,8 +62,7 @@ Partial Friend Class LoadingForm
     Private Sub LoadingForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Errors while closing are dropped so the close always goes on.
         Try
-            Dim hasOverlay As Boolean = Not (overlay Is Nothing)
-            If hasOverlay Then
+            If overlay IsNot Nothing Then
                 Call overlay.Close()
             End If
             Call BSlibv.BSCGWin.Win32.AnimateWindow(Handle, 150, &H90000)
@@ -79,8 +74,7 @@ Partial Friend Class LoadingForm
         End Try
     End Sub
     Protected Overrides Sub OnVisibleChanged(ByVal e As System.EventArgs)
-        Dim t As Boolean = Visible
-        If t Then
+        If Visible Then
             If Not DesignMode Then
                 Call BSlibv.BSCGWin.Win32.AnimateWindow(Handle, 150, &HA0000)
             End If
