@@ -50,12 +50,10 @@ Friend Class KeyValueStore
             ' A table contributes only when this entry equals that exact text. All three tables
             ' set it, so all contribute. A missing key returns Nothing, and ToString would then
             ' throw.
-            Dim isEnabled As Boolean = Tables(i).Item("PlatformIDDataMannager").ToString() = "using System.Management;"
-            If isEnabled Then
+            If Tables(i).Item("PlatformIDDataMannager").ToString() = "using System.Management;" Then
                 ' The vbCrLf separator goes only between tables, so there is no leading line
                 ' break. Three tables give six lines joined by five breaks.
-                Dim hasText As Boolean = result.Length > 0
-                If hasText Then
+                If result.Length > 0 Then
                     ' Only the HardDiskDataLib and HardDiskDataMannager entries are read here; the
                     ' other keys are not used by BuildKey.
                     result = result & vbCrLf & Tables(i).Item("HardDiskDataLib").ToString() & vbCrLf & Tables(i).Item("HardDiskDataMannager").ToString()

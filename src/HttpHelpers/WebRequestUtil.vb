@@ -25,8 +25,7 @@ Friend Class WebRequestUtil
         ' UTF-8 bytes are counted here. Chinese characters take several bytes each, so
         ' ContentLength must come from this array, not the string length.
         Dim PostByte = Encoding.UTF8.GetBytes(sb.ToString())
-        Dim RT = InnerPost("http://service.example/post", PostByte)
-        Return RT
+        Return InnerPost("http://service.example/post", PostByte)
     End Function
 
     ''' <summary>

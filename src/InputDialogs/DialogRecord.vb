@@ -104,23 +104,23 @@ Friend Partial Class DialogRecord
     End Sub
 
     Public Function BuildSummary() As String
-        Dim tp As String = ""
-        Dim djs As Integer
-        For djs = 0 To Sections.Length - 1
+        Dim summary As String = ""
+        Dim i As Integer
+        For i = 0 To Sections.Length - 1
             ' This is a binary, case-sensitive match. A section missing this key yields Nothing,
             ' and ToString then throws. The constructor sets every section to the matching value.
-            If CompareText(GetEntry(Sections(djs), ResourceStrings.ckb(3834)).ToString(), ResourceStrings.ckb(3844), False) = 0 Then
+            If CompareText(GetEntry(Sections(i), ResourceStrings.ckb(3834)).ToString(), ResourceStrings.ckb(3844), False) = 0 Then
                 ' The separator goes only between parts. Two matching sections A/a and B/b give A,
                 ' pair mark, a, separator, B, pair mark, b. Sections appear in index order.
-                If GetLength(tp) > 0 Then
-                    tp = CStr(JoinParts(New String() {tp, ResourceStrings.ckb(3900), GetEntry(Sections(djs), ResourceStrings.ckb(3794)).ToString(), ResourceStrings.ckb(3906), GetEntry(Sections(djs), ResourceStrings.ckb(3810)).ToString()}))
+                If GetLength(summary) > 0 Then
+                    summary = CStr(JoinParts(New String() {summary, ResourceStrings.ckb(3900), GetEntry(Sections(i), ResourceStrings.ckb(3794)).ToString(), ResourceStrings.ckb(3906), GetEntry(Sections(i), ResourceStrings.ckb(3810)).ToString()}))
                 Else
-                    tp = CStr(JoinThree(GetEntry(Sections(djs), ResourceStrings.ckb(3794)).ToString(), ResourceStrings.ckb(3906), GetEntry(Sections(djs), ResourceStrings.ckb(3810)).ToString()))
+                    summary = CStr(JoinThree(GetEntry(Sections(i), ResourceStrings.ckb(3794)).ToString(), ResourceStrings.ckb(3906), GetEntry(Sections(i), ResourceStrings.ckb(3810)).ToString()))
                 End If
             End If
         Next
         ' The result is an empty string when no section matches.
-        Return tp
+        Return summary
     End Function
 
     Public Function Describe() As String
@@ -136,16 +136,16 @@ Friend Partial Class DialogRecord
     ''' <summary>
     ''' No ordering against the update time is checked.
     ''' </summary>
-    Public Sub SetCreatedAt(e As Date)
-        createdAt = e
+    Public Sub SetCreatedAt(value As Date)
+        createdAt = value
     End Sub
 
     Public Function GetUpdatedAt() As Date
         Return updatedAt
     End Function
 
-    Public Sub SetUpdatedAt(e As Date)
-        updatedAt = e
+    Public Sub SetUpdatedAt(value As Date)
+        updatedAt = value
     End Sub
 
     Friend Shared Sub RefreshSources()
@@ -156,18 +156,18 @@ Friend Partial Class DialogRecord
         Return Now
     End Function
 
-    Friend Shared Function FormatValue(e As Object, o As Object) As Object
-        Return Format(e, CStr(o))
+    Friend Shared Function FormatValue(value As Object, style As Object) As Object
+        Return Format(value, CStr(style))
     End Function
 
-    Friend Shared Function ParseDate(e As Object) As Date
-        Return CDate(CStr(e))
+    Friend Shared Function ParseDate(text As Object) As Date
+        Return CDate(CStr(text))
     End Function
 
-    Friend Shared Sub AddEntry(e As Object, o As Object, value As Object)
+    Friend Shared Sub AddEntry(table As Object, key As Object, value As Object)
         ' Hashtable.Add throws on a duplicate or Nothing key, so the five key strings used in each
         ' section must resolve to distinct values.
-        DirectCast(e, Hashtable).Add(o, value)
+        DirectCast(table, Hashtable).Add(key, value)
     End Sub
 
     Friend Shared Function ReturnTrue() As Boolean
@@ -178,34 +178,34 @@ Friend Partial Class DialogRecord
         Return False
     End Function
 
-    Friend Shared Function GetEntry(e As Object, o As Object) As Object
+    Friend Shared Function GetEntry(table As Object, key As Object) As Object
         ' A missing key returns Nothing rather than throwing.
-        Return DirectCast(e, Hashtable)(o)
+        Return DirectCast(table, Hashtable)(key)
     End Function
 
-    Friend Shared Function CompareText(e As Object, o As Object, textCompare As Boolean) As Integer
-        Return StrComp(CStr(e), CStr(o), If(textCompare, CompareMethod.Text, CompareMethod.Binary))
+    Friend Shared Function CompareText(left As Object, right As Object, textCompare As Boolean) As Integer
+        Return StrComp(CStr(left), CStr(right), If(textCompare, CompareMethod.Text, CompareMethod.Binary))
     End Function
 
-    Friend Shared Function GetLength(e As Object) As Integer
-        Return CStr(e).Length
+    Friend Shared Function GetLength(text As Object) As Integer
+        Return CStr(text).Length
     End Function
 
-    Friend Shared Function JoinParts(e As Object) As Object
+    Friend Shared Function JoinParts(parts As Object) As Object
         ' Concat treats Nothing elements as empty.
-        Return String.Concat(DirectCast(e, String()))
+        Return String.Concat(DirectCast(parts, String()))
     End Function
 
-    Friend Shared Function JoinThree(e As Object, o As Object, value As Object) As Object
-        Return String.Concat(CStr(e), CStr(o), CStr(value))
+    Friend Shared Function JoinThree(first As Object, second As Object, third As Object) As Object
+        Return String.Concat(CStr(first), CStr(second), CStr(third))
     End Function
 
     Friend Shared Function GetNewLine() As Object
         Return Environment.NewLine
     End Function
 
-    Friend Shared Function ToText(e As Object) As Object
-        Return CStr(e).ToString()
+    Friend Shared Function ToText(value As Object) As Object
+        Return CStr(value).ToString()
     End Function
 
 End Class
