@@ -142,7 +142,7 @@ Partial Class MainForm
 
     End Sub
 
-    Private Sub OpenItemTest(sender As Object, e As EventArgs) Handles 解锁限制ToolStripMenuItem.Click
+    Private Sub 解锁限制ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 解锁限制ToolStripMenuItem.Click
         Dim NewactivationForm As New ad.SettingsForm
         NewactivationForm.ShowDialog()
     End Sub
